@@ -25,9 +25,10 @@ Public Class Form1Tests
         End While
     End Sub
 
-    '运行 action，点击它弹出的对话框中第一个名为 buttons 之一的按钮；返回这些对话框显示的文字
-    Private Shared Function Answer(action As Action, ParamArray buttons As String()) As String
-        Dim shown = "", seen As New List(Of Form)
+    '运行 action，点击它弹出的对话框中第一个名为 buttons 之一的按钮；返回这些对话框显示的文字（Mono 的 MessageBox 把它存在 msgbox_text）。
+    '对话框 5 秒后还在弹出时释放窗体，让测试结束
+    Private Function Answer(action As Action, ParamArray buttons As String()) As String
+        Dim shown = "", seen As New List(Of Form), deadline = Date.Now.AddSeconds(5)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each d In Application.OpenForms.Cast(Of Form)().Except(seen).Where(Function(x) TypeOf x IsNot 计时器.Form1).ToArray()
@@ -37,6 +38,7 @@ Public Class Form1Tests
                                    Dim b = d.Controls.OfType(Of Button)().First(Function(x) buttons.Contains(x.Text))
                                    d.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
                                Next
+                               If Date.Now > deadline Then f.Dispose()
                            End Sub
         t.Start()
         action()
