@@ -1,8 +1,12 @@
 Public Class Form1
 
     Private a As Integer
+    ' Time that really passed, and the hundredths of it already counted.
+    Private sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+    Private counted As Long
 
     Private Sub 开始_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 开始.Click
+        If Not Timer2.Enabled Then counted = sw.ElapsedMilliseconds \ 10
         Timer2.Enabled = True
     End Sub
 
@@ -46,23 +50,25 @@ Public Class Form1
         MM = Val(M.Text)
         SS = Val(S.Text)
         HHSS = Val(HS.Text)
-        ' Each tick adds one hundredth whatever time really passed, so accuracy depends on the
-        ' tick rate.
-        HS.Text = Format(Val(HHSS) + 1, "00毫秒")
+        ' Ticks come at the timer's own coarse rate, so each tick adds the hundredths that really
+        ' passed since the last one.
+        Dim n As Long = sw.ElapsedMilliseconds \ 10 - counted
+        counted += n
+        HS.Text = Format(Val(HHSS) + n, "00毫秒")
         '毫秒计时
-        While Val(HS.Text) = "100"
-            S.Text = Format(Val(SS) + 1, "00秒钟")
-            HS.Text = Format(0, "00毫秒")
+        While Val(HS.Text) >= 100
+            S.Text = Format(Val(S.Text) + 1, "00秒钟")
+            HS.Text = Format(Val(HS.Text) - 100, "00毫秒")
         End While
         '秒钟计时
-        While Val(S.Text) = "60"
-            M.Text = Format(Val(MM) + 1, "00分钟")
-            S.Text = Format(0, "00秒钟")
+        While Val(S.Text) >= 60
+            M.Text = Format(Val(M.Text) + 1, "00分钟")
+            S.Text = Format(Val(S.Text) - 60, "00秒钟")
         End While
 
-        While Val(M.Text) = "60"
-            H.Text = Format(Val(HH) + 1, "00小时")
-            M.Text = Format(0, "00分钟")
+        While Val(M.Text) >= 60
+            H.Text = Format(Val(H.Text) + 1, "00小时")
+            M.Text = Format(Val(M.Text) - 60, "00分钟")
         End While
 
         ' Hours are never wrapped; counting stops once 9999 is reached.
@@ -98,8 +104,7 @@ Public Class Form1
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If SFD.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso SFD.FileName <> "" Then
-            ' Appends, so saving the same list twice writes its entries twice.
-            My.Computer.FileSystem.WriteAllText(SFD.FileName, 记录区.Text, Append:=True)
+            My.Computer.FileSystem.WriteAllText(SFD.FileName, 记录区.Text, Append:=False)
         End If
 
     End Sub

@@ -74,10 +74,12 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub 开始_逐跳计数()
+    Public Sub 开始_按实际经过的时间计数()
+        Dim clock = Diagnostics.Stopwatch.StartNew()
         f.开始.PerformClick()
-        Pump(Function() f.HS.Text <> "00毫秒")
-        Assert.NotEqual("00小时00分钟00秒钟00毫秒", Shown())
+        Pump(Function() clock.ElapsedMilliseconds >= 1000)
+        f.暂停.PerformClick()
+        Assert.InRange(Val(f.S.Text) * 100 + Val(f.HS.Text), 90, clock.ElapsedMilliseconds / 10)
     End Sub
 
     <Fact>
@@ -89,8 +91,9 @@ Public Class Form1Tests
         Pump(Function() f.HS.Text <> "41毫秒")
         Assert.Equal("00小时00分钟07秒钟41毫秒", Shown())
         f.开始.PerformClick()
-        Tick(f.Timer2)
-        Assert.Equal("00小时00分钟07秒钟42毫秒", Shown())
+        Pump(Function() f.HS.Text <> "41毫秒")
+        Assert.StartsWith("00小时00分钟07秒钟", Shown())
+        Assert.True(Val(f.HS.Text) > 41)
     End Sub
 
     <Fact>
@@ -105,8 +108,10 @@ Public Class Form1Tests
     <Fact>
     Public Sub 计时_进位()
         Fields("00小时", "59分钟", "59秒钟", "99毫秒")
+        f.开始.PerformClick()
+        Threading.Thread.Sleep(1050)
         Tick(f.Timer2)
-        Assert.Equal("01小时00分钟00秒钟00毫秒", Shown())
+        Assert.StartsWith("01小时00分钟01秒钟0", Shown())
     End Sub
 
     <Fact>
@@ -143,7 +148,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub 保存记录_确定追加到文件_取消不写()
+    Public Sub 保存记录_确定写入文件_取消不写()
         Dim path = IO.Path.GetTempFileName()
         f.记录.PerformClick()
         Tick(f.Timer3)
@@ -152,7 +157,7 @@ Public Class Form1Tests
         Assert.Equal("", IO.File.ReadAllText(path))
         Answer(AddressOf f.Button2.PerformClick, "Save", "OK")
         Answer(AddressOf f.Button2.PerformClick, "Save", "OK")
-        Assert.Equal(f.记录区.Text & f.记录区.Text, IO.File.ReadAllText(path))
+        Assert.Equal(f.记录区.Text, IO.File.ReadAllText(path))
         IO.File.Delete(path)
     End Sub
 
