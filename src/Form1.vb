@@ -40,15 +40,9 @@ Public Class Form1
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        Dim HH As Integer
-        Dim MM As Integer
-        Dim SS As Integer
         Dim HHSS As Integer
         ' Val reads only the leading digits and stops at the unit suffix, so "07秒钟" gives 7; these
         ' text boxes are the only store of elapsed time.
-        HH = Val(H.Text)
-        MM = Val(M.Text)
-        SS = Val(S.Text)
         HHSS = Val(HS.Text)
         ' Ticks come at the timer's own coarse rate, so each tick adds the hundredths that really
         ' passed since the last one.
