@@ -1,6 +1,6 @@
 Public Class Form1
 
-    Private a As Integer
+    Private 名次 As Integer
     ' Time that really passed, and the hundredths of it already counted.
     Private sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
     Private counted As Long
@@ -30,12 +30,12 @@ Public Class Form1
     End Sub
 
     Private Sub 记录_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 记录.Click
-        a = a + 1
+        名次 = 名次 + 1
         If 记录区.Text = "" Then
             ' An empty list restarts numbering at 1, so clearing the list resets lap numbers.
-            a = 1
+            名次 = 1
         End If
-        记录区.Text = "第" & a & "名:" & H.Text & "," & M.Text & "," & S.Text & "," & HS.Text & "；" & vbCrLf & 记录区.Text
+        记录区.Text = "第" & 名次 & "名:" & H.Text & "," & M.Text & "," & S.Text & "," & HS.Text & "；" & vbCrLf & 记录区.Text
 
     End Sub
 
