@@ -40,15 +40,13 @@ Public Class Form1
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        Dim HHSS As Integer
-        ' Val reads only the leading digits and stops at the unit suffix, so "07秒钟" gives 7; these
-        ' text boxes are the only store of elapsed time.
-        HHSS = Val(HS.Text)
         ' Ticks come at the timer's own coarse rate, so each tick adds the hundredths that really
         ' passed since the last one.
         Dim n As Long = sw.ElapsedMilliseconds \ 10 - counted
         counted += n
-        HS.Text = Format(Val(HHSS) + n, "00毫秒")
+        ' Val reads only the leading digits and stops at the unit suffix, so "07秒钟" gives 7; these
+        ' text boxes are the only store of elapsed time.
+        HS.Text = Format(Val(HS.Text) + n, "00毫秒")
         '毫秒计时
         While Val(HS.Text) >= 100
             S.Text = Format(Val(S.Text) + 1, "00秒钟")
