@@ -64,7 +64,7 @@ Public Class Form1
         End While
 
         ' Hours are never wrapped; counting stops once 9999 is reached.
-        If Val(H.Text) = "9999" Then
+        If Val(H.Text) = 9999 Then
             MsgBox("已达最大时间!")
             Timer2.Enabled = False
         End If
